@@ -21,8 +21,9 @@ Public Class CycleTests
             Sub()
                 Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Open")
                 If dialog Is Nothing Then Return
-                AllControls(dialog).OfType(Of ComboBox)().ElementAt(1).Text = path
-                AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                Dim controls As List(Of Control) = AllControls(dialog)
+                controls.OfType(Of ComboBox)().ElementAt(1).Text = path
+                controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
             End Sub
         answer.Start()
         cycle.Button1.PerformClick()
