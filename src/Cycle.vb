@@ -43,6 +43,7 @@ Public Class Cycle
                 ' Line breaks and commas both become ";". Each file line "duty,time" yields two
                 ' entries, so the list alternates duty and time.
                 linein = linein.Replace(vbCrLf, ";")
+                linein = linein.Replace(vbLf, ";")
                 linein = linein.Replace(",", ";")
                 message = linein.Split(";")
                 i = message.Length
@@ -68,10 +69,11 @@ Public Class Cycle
                         StepSize.Items.Add(message(k + 1))
                     End If
                 Next k
-                ins.Close()
                 TextBox4.Text = "PWM Cycling File Loaded"
             Catch ex As Exception
                 TextBox4.Text = ex.Message
+            Finally
+                ins.Close()
             End Try
         Catch ex As Exception
 
@@ -172,8 +174,10 @@ Public Class Cycle
                 WR(4) = AscW(Mid(temp, 4, 1))
             End If
             FrmMain.SendUSBCommand(WR, Nbytes, RBytes)
-            Duty.SelectedIndex = 0
-            StepSize.SelectedIndex = 0
+            If Duty.Items.Count > 0 Then
+                Duty.SelectedIndex = 0
+                StepSize.SelectedIndex = 0
+            End If
             ' The interval goes back to 500 ms, so the first tick of the next Start waits half a
             ' second.
             Timer1.Interval = 500
@@ -200,7 +204,7 @@ Public Class Cycle
                 maxsteps = StepSize.Items.Count
                 TextBox4.Text = "PWM Cycling ..." & vbCrLf
             Case 1
-                If loopcnt < Convert.ToInt32(lpcnt.Text) Then
+                If loopcnt < Val(lpcnt.Text) Then
                     ' After the last step of a loop, this counts the loop, shows one fewer
                     ' remaining, and sends step 0 of the next loop in the same tick.
                     If stepindex > (maxsteps - 1) Then                  'this is when we need to move to the next loop
@@ -274,7 +278,7 @@ Public Class Cycle
                 Else
                     ' On the last loop, the tick after the final step sends duty 0 and sets state
                     ' 2. loopcnt is bumped past the count, so no later tick matches here.
-                    If loopcnt = Convert.ToInt32(lpcnt.Text) Then
+                    If loopcnt = Val(lpcnt.Text) Then
                         If stepindex > (maxsteps - 1) Then      'Last loop set the duty cycle to 0 and end
                             lprem.Text = Convert.ToString(Convert.ToInt32(lprem.Text) - 1)
                             state = 2                   'Done
@@ -335,7 +339,10 @@ Public Class Cycle
                             FrmMain.SendUSBCommand(WR, Nbytes, RBytes)
                             stepindex += 1
                         End If
-
+                    Else
+                        ' A loop count under 1, or none before a file is loaded, plays nothing.
+                        state = 2
+                        TextBox4.AppendText("Done" & vbCrLf)
                     End If
                 End If
             Case 2
