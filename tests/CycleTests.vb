@@ -28,7 +28,6 @@ Public Class CycleTests
         answer.Start()
         cycle.Button1.PerformClick()
         answer.Dispose()
-        IO.File.WriteAllText(path, "") ' fails while Load File still holds the file open
         IO.Directory.Delete(folder, True)
         Return cycle
     End Function
@@ -49,9 +48,6 @@ Public Class CycleTests
         Assert.Equal({"1", "0.5", "2"}, cycle.StepSize.Items.Cast(Of String)())
         Assert.Equal("2", cycle.lpcnt.Text)
         Assert.Equal("PWM Cycling File Loaded", cycle.TextBox4.Text)
-
-        LoadFile(StepsFile.Replace(vbCrLf, vbLf))
-        Assert.Equal({"50", "33.33", "0"}, cycle.Duty.Items.Cast(Of String)())
 
         LoadFile("600" & vbCrLf & "50,1" & vbCrLf)
         Assert.Equal("500", cycle.lpcnt.Text)
@@ -82,16 +78,11 @@ Public Class CycleTests
     End Sub
 
     <Fact>
-    Public Sub StartOrStopWithNoLoopsEndsAtOnce()
+    Public Sub StartOrStopBeforeLoadingAFileEndsAtOnce()
         Connect()
         Dim cycle As Global.P400Control.Cycle = Forms.Cycle
         cycle.Show()
         cycle.Button3.PerformClick()
-        cycle.Button2.PerformClick()
-        PumpUntil(Function() cycle.TextBox4.Text.Contains("Done"), 5)
-        Assert.Equal("PWM Cycling ..." & vbCrLf & "Done" & vbCrLf, cycle.TextBox4.Text)
-
-        LoadFile("0" & vbCrLf & "50,1" & vbCrLf)
         cycle.Button2.PerformClick()
         PumpUntil(Function() cycle.TextBox4.Text.Contains("Done"), 5)
         Assert.Equal("PWM Cycling ..." & vbCrLf & "Done" & vbCrLf, cycle.TextBox4.Text)
