@@ -36,7 +36,7 @@ Partial Class FrmHelp
         Me.HelpText.TabIndex = 0
         Me.HelpText.Text = "Press Connect on the main window first. Until then Start in the Ramp and Cycle windows says the unit is not connected." & vbCrLf & vbCrLf & _
             "Ramp: Time is the seconds per step (0.5 to 30000). Duty Min and Duty Max are in percent, and Duty Max may not be below Duty Min. Duty Step Up and Duty Step Down are the percent added or taken away at each step. Loop Count is 1 to 500. Start runs the ramp; Stop sets the output to 0." & vbCrLf & vbCrLf & _
-            "Cycle: Load File reads a text file. Its first line is the loop count (capped at 500), then comes one ""duty,time"" line per step: duty 0 to 100 percent (else 0), time 0.5 to 30000 seconds (else 1). Lines end in CR LF. Start plays the steps for that many loops; Stop sets the output to 0."
+            "Cycle: Load File reads a text file. Its first line is the loop count (capped at 500), then comes one ""duty,time"" line per step: duty 0 to 100 percent (else 0), time 0.5 to 30000 seconds (else 1). Lines end in CR LF or LF. Start plays the steps for that many loops; Stop sets the output to 0."
         '
         'FrmHelp
         '
